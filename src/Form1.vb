@@ -149,14 +149,14 @@ Public Class Form1
                 ' and File.Move refuse to overwrite.
                 Try
                     With New Mp3Class(F.FullName)
-                        artist = id3v2Object.TTAG("TPE1").Trim 'artist
-                        Dim title As String = id3v2Object.TTAG("TIT2").Trim 'title
-                        book = id3v2Object.TTAG("TALB").Trim 'album
+                        artist = id3v2Object.get_TTAG("TPE1").Trim 'artist
+                        Dim title As String = id3v2Object.get_TTAG("TIT2").Trim 'title
+                        book = id3v2Object.get_TTAG("TALB").Trim 'album
                         ' Genre is taken from the ID3v1 genre ID; all other fields come from ID3v2
                         ' text frames.
                         genre = .GetGenreString(.ID3v1.GenreID)
-                        year_tag = id3v2Object.TTAG("TYER").Trim 'year
-                        track = id3v2Object.TTAG("TRCK").Trim 'track number
+                        year_tag = id3v2Object.get_TTAG("TYER").Trim 'year
+                        track = id3v2Object.get_TTAG("TRCK").Trim 'track number
                         Dialog1.progressbar_file.Value = 10
                         ' Tags that are empty, a single space, or contain the replacement
                         ' character fall back to "Unknown Artist".

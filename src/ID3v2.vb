@@ -1280,7 +1280,7 @@ Public Class ID3v2
     End Function
 
 
-    Private Function int_to_genre(ByVal iGenre As Short) As String
+    Friend Shared Function int_to_genre(ByVal iGenre As Short) As String
         Dim Genre() = {"Blues", "Classic Rock", "Country", "Dance", "Disco", _
                     "Funk", "Grunge", "Hip -Hop", "Jazz", "Metal", "New Age", "Oldies", _
                     "Other", "Pop", "R&B", "Rap", "Reggae", "Rock", "Techno", _
