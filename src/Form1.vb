@@ -135,9 +135,8 @@ Public Class Form1
             Dialog1.progressbar_total.Value = Dialog1.progressbar_total.Value + 1
             ' The loop runs on the UI thread, so the form is repainted by hand after each step.
             Me.Update()
-            ' The comparison is case-sensitive, so ".MP3" files are counted in the total bar but
-            ' never sorted.
-            If F.Extension = ".mp3" Then
+            ' The comparison ignores case, so ".MP3" files are sorted too.
+            If String.Equals(F.Extension, ".mp3", StringComparison.OrdinalIgnoreCase) Then
 
                 Dim id3v2Object As New ID3v2
                 Dim artist, genre, book, year_tag, track As String
@@ -234,9 +233,9 @@ Public Class Form1
                         Catch ex As Exception
                             MsgBox(ex.Message)
                         End Try
-                        Dim baseFull As String = System.IO.Path.GetFullPath(Destination).TrimEnd("\"c) + "\"
+                        Dim baseFull As String = System.IO.Path.GetFullPath(Destination).TrimEnd(System.IO.Path.DirectorySeparatorChar) + System.IO.Path.DirectorySeparatorChar
                         Dim targetFull As String = System.IO.Path.GetFullPath(System.IO.Path.Combine(Destination, dn + F.Extension))
-                        ' The trailing backslash on baseFull stops a sibling such as "D:\Music2"
+                        ' The trailing separator on baseFull stops a sibling such as "D:\Music2"
                         ' from passing as inside "D:\Music". The throw lands in the per-file
                         ' Catch, so that file is skipped without a message.
                         If Not targetFull.StartsWith(baseFull, StringComparison.OrdinalIgnoreCase) Then
