@@ -31,6 +31,14 @@ Friend Class FrmId3
 
     Dim myID3 As ID3v2
 
+    ''' <summary>
+    ''' Builds the controls and takes the tag to edit, so that FrmId3_Load can read it.
+    ''' </summary>
+    Public Sub New(ByVal Tag As ID3v2)
+        InitializeComponent()
+        myID3 = Tag
+    End Sub
+
     Private Sub cmd_ajoute_COMM_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmd_ajoute_COMM.Click
         myID3.add_COMM()
         If myID3.get_nbCOMM() = 1 Then
@@ -429,7 +437,7 @@ Error_Handler:
     End Sub
 
     ''' <summary>
-    ''' This reads myID3.Filename first, so myID3 must already be assigned when the form is shown.
+    ''' This reads myID3.Filename first: the constructor hands in myID3.
     ''' </summary>
     Private Sub FrmId3_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         'Affiche la fenêtre d'options id3

@@ -388,7 +388,8 @@ Public Class ID3
                 id3Info.APIC(id3Info.nbAPIC).Picture_Type = Asc(Mid(frame.info, i + 1, 1))
                 i1 = i + 2
                 If sEncode = 0 Then
-                    i = 1
+                    ' From 0, so that the first test takes one character and an empty description ends there.
+                    i = 0
                     vTemp = ""
                     While Right(vTemp, 1) <> Chr(0)
                         i = i + 1
@@ -972,7 +973,11 @@ Public Class ID3
     '*** Dialogue ID3
     Public Sub ShowDialog() Implements ID3Parser.ShowDialog
         Dim ret As FrmId3
-        ret = New FrmId3
+        ' FrmId3 edits an ID3v2: it is read from the same file, so the dialog edits this file.
+        Dim Tag As New ID3v2
+        Tag.Filename = Filename
+        Tag.GetId3()
+        ret = New FrmId3(Tag)
         ret.ShowDialog()
     End Sub
     '*** Titre : NECESSAIRE

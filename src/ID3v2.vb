@@ -425,7 +425,8 @@ Public Class ID3v2
                 lPos = lngueTrame + 2
 
                 If frame.Encoding = 0 Then
-                    lngueTrame = 1
+                    ' From 0, so that the first test takes one character and an empty description ends there.
+                    lngueTrame = 0
                     sTmp = ""
                     Do While Right(sTmp, 1) <> vbNullChar
                         lngueTrame = lngueTrame + 1
@@ -518,6 +519,8 @@ Public Class ID3v2
             Next
 
             For iPos = 1 To id3Info.nbWTAG
+                ' An empty URL has no first character to split off: no frame is written for it.
+                If id3Info.WTAG(iPos - 1).donnees = "" Then Continue For
                 FrameHeader.Initialize()
                 FrameHeader.id = id3Info.WTAG(iPos - 1).Tag
                 FrameHeader.Flags = (Chr(0) & Chr(0))
@@ -974,7 +977,7 @@ Public Class ID3v2
 #End Region
 
     Public Sub ShowDialog() Implements ID3Parser.ShowDialog
-        Dim F As New FrmId3
+        Dim F As New FrmId3(Me)
         F.ShowDialog()
     End Sub
 
