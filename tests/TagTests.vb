@@ -1,0 +1,62 @@
+''' <summary>
+''' Reading and writing tags through the ID3Parser plug-ins ID3v2 and ID3.
+''' </summary>
+Public Class TagTests
+    Private ReadOnly Folder As String = NewFolder()
+
+    Private Function TaggedFile() As String
+        Return MakeFile(Folder, "tagged.mp3", Tag(TextFrame("TIT2", "Café"), UnicodeFrame("TPE1", "Björk Ωmega"), TextFrame("TALB", "Début"), TextFrame("TRCK", "3/12"), PictureFrame("", Png())), Audio)
+    End Function
+
+    <Fact>
+    Public Sub ID3v2ReadsLatin1AndUnicodeTextFrames()
+        Dim Parser As ID3Parser = ReadTag(TaggedFile())
+        Assert.Equal("Café", Parser.GetTitle())
+        Assert.Equal("Björk Ωmega", Parser.GetArtist())
+        Dim Tag As ID3v2 = CType(Parser, ID3v2)
+        Assert.Equal("Début", Tag.get_TTAG("TALB"))
+        Assert.Equal("3/12", Tag.get_TTAG("TRCK"))
+        Assert.Equal(1, Tag.Get_nbAPIC())
+    End Sub
+
+    <Fact>
+    Public Sub ID3v2FallsBackToID3v1WithoutAnID3v2Tag()
+        Dim Tag As ID3v2 = ReadTag(MakeFile(Folder, "v1.mp3", Audio, TagV1("Song", "Band", "Record", "1999", 7, 17)))
+        Assert.Equal("Song", Tag.GetTitle())
+        Assert.Equal("Band", Tag.GetArtist())
+        Assert.Equal("Record", Tag.get_TTAG("TALB"))
+        Assert.Equal("1999", Tag.get_TTAG("TYER"))
+        Assert.Equal("7", Tag.get_TTAG("TRCK"))
+        Assert.Equal("(17)", Tag.get_TTAG("TCON"))
+    End Sub
+
+    <Fact>
+    Public Sub ID3ReadsTheSameFiles()
+        Dim Parser As ID3Parser = New ID3 With {.Filename = TaggedFile()}
+        Parser.GetId3()
+        Assert.Equal("Café", Parser.GetTitle())
+        Assert.Equal("Björk Ωmega", Parser.GetArtist())
+        Assert.Equal(1, CType(Parser, ID3).Get_nbAPIC())
+        Dim Tag As New ID3 With {.Filename = MakeFile(Folder, "v1.mp3", Audio, TagV1("Song", "Band", "Record", "1999", 7, 17))}
+        Tag.GetId3()
+        Assert.Equal("Song", Tag.GetTitle())
+        Assert.Equal("Band", Tag.GetArtist())
+        Assert.Equal("(17)", Tag.get_TTAG("TCON"))
+    End Sub
+
+    <Fact>
+    Public Sub SaveId3WritesATagThatReadsBack()
+        For Each FilePath As String In {TaggedFile(), MakeFile(Folder, "plain.mp3", Audio)}
+            Dim Tag As ID3v2 = ReadTag(FilePath)
+            Tag.set_TTAG("TIT2", "Neuer Titel")
+            Tag.set_TTAG("TPE1", "Ørsted")
+            Tag.To_save = True
+            Tag.SaveId3()
+            Dim Back As ID3v2 = ReadTag(FilePath)
+            Assert.Equal("Neuer Titel", Back.GetTitle())
+            Assert.Equal("Ørsted", Back.GetArtist())
+            Dim Bytes As Byte() = File.ReadAllBytes(FilePath)
+            Assert.Equal(Audio, Bytes.Skip(Bytes.Length - Audio.Length).ToArray())
+        Next
+    End Sub
+End Class
