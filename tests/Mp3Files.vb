@@ -11,10 +11,7 @@ Public Module Mp3Files
 
     ''' <summary>An ID3v2.3 frame: id, 4-byte big-endian size, 2 flag bytes, data.</summary>
     Public Function Frame(ByVal Id As String, ByVal Data As Byte()) As Byte()
-        Dim Bytes As New List(Of Byte)(Latin1(Id))
-        Bytes.AddRange({CByte(Data.Length >> 24), CByte((Data.Length >> 16) And 255), CByte((Data.Length >> 8) And 255), CByte(Data.Length And 255), 0, 0})
-        Bytes.AddRange(Data)
-        Return Bytes.ToArray()
+        Return Concat(Latin1(Id), {CByte(Data.Length >> 24), CByte((Data.Length >> 16) And 255), CByte((Data.Length >> 8) And 255), CByte(Data.Length And 255), 0, 0}, Data)
     End Function
 
     ''' <summary>A text frame in Latin-1 (encoding 0).</summary>

@@ -5,10 +5,6 @@
 Module Program
     <STAThread>
     Sub Main(ByVal Args As String())
-        If Args.Length <> 1 Then
-            Console.WriteLine("Usage: TagEditor.exe file.mp3")
-            Return
-        End If
         Dim Tag As New ID3v2
         Tag.Filename = Args(0)
         Dim Plugin As ID3Parser = Tag
