@@ -650,6 +650,7 @@ Public Class ID3
         FileClose(1)
         If IdentifierBD.Identifier = "ID3" Then
             Fichier_sans_tag = Mid(Fichier_sans_tag, Id3_Sizetagbegin + 11)
+            Kill(Filename)
             FileOpen(1, Filename, OpenMode.Binary, OpenAccess.Write, OpenShare.Shared)
             FilePut(1, Id3_AllFrames & Fichier_sans_tag)
             FileClose(1)

@@ -657,6 +657,7 @@ Public Class ID3v2
             If OldHead.Identifier = "ID3" Then
                 lTailleOld = lTailleOld + 11
                 sTmp = Mid(sTmp, lTailleOld)
+                Kill(Filename)
                 FileOpen(1, Filename, OpenMode.Binary, OpenAccess.Write, OpenShare.Shared)
                 FilePut(1, sTabEntete & sTmp)
                 FileClose(1)

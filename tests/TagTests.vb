@@ -59,4 +59,23 @@ Public Class TagTests
             Assert.Equal(Audio, Bytes.Skip(Bytes.Length - Audio.Length).ToArray())
         Next
     End Sub
+
+    <Fact>
+    Public Sub SavingASmallerTagLeavesNothingOfTheOldFileBehind()
+        Dim V1 As Byte() = TagV1("Song", "Band", "Record", "1999", 7, 17)
+        For Each Parser As Object In {New ID3v2, New ID3}
+            Dim FilePath As String = MakeFile(Folder, "smaller.mp3", Tag(TextFrame("TIT2", "Café"), PictureFrame("cover", Png())), Audio, V1)
+            Parser.Filename = FilePath
+            Parser.GetId3()
+            Parser.remove_APIC(0)
+            Parser.To_save = True
+            Parser.SaveId3()
+            Dim Bytes As Byte() = File.ReadAllBytes(FilePath)
+            Dim TagLength As Integer = 10 + ((CInt(Bytes(6)) << 21) Or (CInt(Bytes(7)) << 14) Or (CInt(Bytes(8)) << 7) Or Bytes(9))
+            Assert.Equal(Concat(Audio, V1), Bytes.Skip(TagLength).ToArray())
+            Dim Back As ID3v2 = ReadTag(FilePath)
+            Assert.Equal(0, Back.Get_nbAPIC())
+            Assert.Equal("Café", Back.GetTitle())
+        Next
+    End Sub
 End Class
