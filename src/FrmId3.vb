@@ -71,9 +71,8 @@ Friend Class FrmId3
         fdOpen.Filter = fdOpen.Filter & "|Images JPEG|*.jpeg;*.jpg"
         fdOpen.Filter = fdOpen.Filter & "|Images PNG|*.png"
 
-        fdOpen.ShowDialog()
-        New_file_name = fdOpen.FileName
-        ' on récupère le nom de fichier
+        ' on récupère le nom de fichier; a cancelled dialog gives none
+        If fdOpen.ShowDialog() = DialogResult.OK Then New_file_name = fdOpen.FileName
 
         If New_file_name <> "" Then
 
@@ -163,9 +162,10 @@ Friend Class FrmId3
             End If
 
             ' Setting Value from code does not raise Scroll, so the display is refreshed by
-            ' calling ScrollImage_Change directly.
-            ScrollImage_Change(myID3.Get_nbAPIC())
+            ' calling ScrollImage_Change directly. Value comes first: the description shown by
+            ' ScrollImage_Change is written to the picture at Value.
             ScrollImage.Value = myID3.Get_nbAPIC()
+            ScrollImage_Change(myID3.Get_nbAPIC())
 
         End If
 
@@ -208,15 +208,16 @@ Friend Class FrmId3
 
         fdSave.Title = "Sauvegarder une image..."
 
-        fdSave.ShowDialog()
-        ' on récupère le nom de fichier
-        New_file_name = fdSave.FileName
+        ' on récupère le nom de fichier; a cancelled dialog gives none
+        If fdSave.ShowDialog() = DialogResult.OK Then New_file_name = fdSave.FileName
 
 
         If New_file_name <> "" Then
             ' This tests the exact filter string set above, so the two strings must stay
             ' identical.
             If fdSave.Filter <> "Images BMP|*.bmp" Then
+                ' Binary mode writes over a file without shortening it, so an older file goes first.
+                IO.File.Delete(New_file_name)
                 FileOpen(2, New_file_name, OpenMode.Binary)
                 FilePut(2, myID3.get_PictureData(ScrollImage.Value - 1))
                 FileClose(2)

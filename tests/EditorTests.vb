@@ -64,6 +64,36 @@ Public Class EditorTests
     End Sub
 
     <Fact>
+    Public Sub PicturesAreAddedAfterThePictureShown()
+        Dim Picture As String = MakeFile(Folder, "cover.png", Png())
+        Edit(ReadTag(Song), Sub(Editor)
+                                Find(Of TextBox)(Editor, "txt_description").Text = "front"
+                                ChooseFile(Picture, AddressOf Find(Of Button)(Editor, "cmd_ajoute_image").PerformClick)
+                                ChooseFile(Nothing, AddressOf Find(Of Button)(Editor, "cmd_ajoute_image").PerformClick)
+                                Find(Of Button)(Editor, "cmdSave").PerformClick()
+                            End Sub)
+        Dim Back As ID3v2 = ReadTag(Song)
+        Assert.Equal(2, Back.Get_nbAPIC())
+        Assert.Equal("front", Back.get_PictureDescr(0))
+        Assert.Equal("image/png", Back.get_PictureMIME(1))
+    End Sub
+
+    <Fact>
+    Public Sub APictureIsSavedToTheChosenFileOnly()
+        Dim Target As String = MakeFile(Folder, "saved.png", New Byte(999) {})
+        Dim Saved As Byte() = Nothing
+        Edit(ReadTag(Song), Sub(Editor)
+                                ChooseFile(Target, AddressOf Find(Of Button)(Editor, "Cmd_SaveImage").PerformClick)
+                                Saved = File.ReadAllBytes(Target)
+                                File.WriteAllBytes(Target, {1, 2, 3})
+                                ChooseFile(Nothing, AddressOf Find(Of Button)(Editor, "Cmd_SaveImage").PerformClick)
+                                Find(Of Button)(Editor, "cmdCancel").PerformClick()
+                            End Sub)
+        Assert.Equal(Png(), Saved)
+        Assert.Equal(New Byte() {1, 2, 3}, File.ReadAllBytes(Target))
+    End Sub
+
+    <Fact>
     Public Sub ID3OpensTheEditorOnItsFile()
         Dim Title As String = Nothing
         Dim Parser As New ID3 With {.Filename = Song}

@@ -29,6 +29,27 @@ Public Module UI
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Runs Action and answers the file dialog that it opens: FilePath is typed as the file name and
+    ''' Open or Save clicked, and replacing a file is agreed to; where FilePath is Nothing, Cancel.
+    ''' </summary>
+    Public Sub ChooseFile(ByVal FilePath As String, ByVal Action As Action)
+        WhileOpen("MessageBox", Sub(Box) Click(Box, "OK"),
+                  Sub() WhileOpen("DialogForm", Sub(Dialog)
+                                                    If FilePath Is Nothing Then
+                                                        Click(Dialog, "Cancel")
+                                                    Else
+                                                        Dialog.Controls.OfType(Of ComboBox)().First(Function(Box) Box.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
+                                                        Click(Dialog, "Open", "Save")
+                                                    End If
+                                                End Sub, Action))
+    End Sub
+
+    ''' <summary>Clicks the button of Window whose text is one of Texts.</summary>
+    Private Sub Click(ByVal Window As Form, ByVal ParamArray Texts As String())
+        Window.Controls.OfType(Of Button)().First(Function(Button) Texts.Contains(Button.Text)).PerformClick()
+    End Sub
+
     ''' <summary>Runs Action, closes each message box it opens and returns their captions.</summary>
     Public Function MessageBoxes(ByVal Action As Action) As List(Of String)
         Dim Captions As New List(Of String)
