@@ -149,7 +149,8 @@ Public Class ID3
                 sAlbum = Trim(Replace(mp3_info.Album, Chr(0), ""))
                 sArtist = Trim(Replace(mp3_info.Artist, Chr(0), ""))
                 sYear = Trim(Replace(mp3_info.sYear, Chr(0), ""))
-                If Trim(Replace(mp3_info.comments, Chr(0), "")) <> "" Then
+                ' The ID3v1 comment is taken only where the ID3v2 tag has none.
+                If Trim(Replace(mp3_info.comments, Chr(0), "")) <> "" And id3Info.nbCOMM = 0 Then
                     id3Info.COMM(0).lng = "fre"
                     id3Info.COMM(0).comments = Trim(Replace(mp3_info.comments, Chr(0), ""))
                     id3Info.nbCOMM = id3Info.nbCOMM + 1
@@ -175,9 +176,10 @@ Public Class ID3
         If Trim(sArtist) = "" Then sArtist = "Unknown"
         If Trim(sYear) = "" Then sYear = "xxxx"
         set_TTAG("TIT2", sTitle)
-        set_TTAG("TALB", sAlbum)
-        set_TTAG("TPE1", sArtist)
-        set_TTAG("TYER", sYear)
+        ' Album, artist and year of the ID3v2 tag, where it has them, are kept.
+        If get_TTAG("TALB") = "" Then set_TTAG("TALB", sAlbum)
+        If get_TTAG("TPE1") = "" Then set_TTAG("TPE1", sArtist)
+        If get_TTAG("TYER") = "" Then set_TTAG("TYER", sYear)
         If sPiste <> "" Then
             set_TTAG("TRCK", sPiste)
         End If
@@ -235,13 +237,22 @@ Public Class ID3
                     FileGet(1, Header_frame.Flags)
                     i1 = i1 + 10
                     If isID3v2Tag(Header_frame.id) = False Then Exit While
-                    i = BitsToLowFrame(Header_frame.Size)
+                    ' ID3v2.4 frame sizes are sync-safe, like the tag's size.
+                    If Id3Header.version1 = 4 Then i = BitsToLow(Header_frame.Size) Else i = BitsToLowFrame(Header_frame.Size)
                     If i > LOF(1) - Seek(1) + 1 Then Exit While
                     If i <> 0 Then
                         frame.info = Space(i - 1)
                         FileGet(1, frame.Encoding)
                         FileGet(1, frame.info)
+                        Err.Clear()
                         Dispatch(Header_frame.id, frame)
+                        ' A frame that cannot be read is kept as it is, so that saving writes it back.
+                        If Err.Number <> 0 Then
+                            ReDim Preserve id3Info.AUTRES(id3Info.nbAUTRES)
+                            id3Info.AUTRES(id3Info.nbAUTRES).Tag = Header_frame.id
+                            id3Info.AUTRES(id3Info.nbAUTRES).donnees = frame
+                            id3Info.nbAUTRES = id3Info.nbAUTRES + 1
+                        End If
                         i1 = i1 + i
                     End If
                 End While
@@ -280,18 +291,19 @@ Public Class ID3
             Case "TXXX"
                 ReDim Preserve id3Info.TXXX(id3Info.nbTXXX)
                 If sEncode = 1 Then
-                    i = Len(frame.info)
-                    While Right(sDescr, 2) <> Chr(0) & Chr(0)
-                        sDescr = Mid(frame.info, 1, i)
-                        i = i - 1
+                    ' The description ends at the first double null on a character boundary.
+                    i = -1
+                    While Right(sDescr, 2) <> Chr(0) & Chr(0) And i < Len(frame.info)
+                        i = i + 2
+                        sDescr = Mid(frame.info, 1, i + 1)
                     End While
                     sDescr = Mid(sDescr, 1, Len(sDescr) - 2)
                     sDescr = FromUnicode(sDescr)
                     vData = Mid(frame.info, i + 2)
-                    vData = FromUnicode(vData)
+                    vData = Replace(FromUnicode(vData), Chr(0), "")
                 ElseIf sEncode = 0 Then
                     i = 1
-                    While Right(sDescr, 1) <> Chr(0)
+                    While Right(sDescr, 1) <> Chr(0) And i <= Len(frame.info)
                         sDescr = Mid(frame.info, 1, i)
                         i = i + 1
                     End While
@@ -314,7 +326,7 @@ Public Class ID3
                     i = i + 2
                 ElseIf sEncode = 0 Then
                     i = 1
-                    While Right(sDescr, 1) <> Chr(0)
+                    While Right(sDescr, 1) <> Chr(0) And i <= Len(frame.info)
                         sDescr = Mid(frame.info, 1, i)
                         i = i + 1
                     End While
@@ -329,18 +341,19 @@ Public Class ID3
                 vTemp = Mid(frame.info, 1, 3)
                 id3Info.USLT(id3Info.nbUSLT).lng = vTemp
                 If sEncode = 1 Then
-                    i = Len(frame.info) - 3
-                    While Right(sDescr, 2) <> Chr(0) & Chr(0)
-                        sDescr = Mid(frame.info, 4, i)
-                        i = i - 1
+                    ' The description ends at the first double null on a character boundary.
+                    i = -1
+                    While Right(sDescr, 2) <> Chr(0) & Chr(0) And i < Len(frame.info) - 3
+                        i = i + 2
+                        sDescr = Mid(frame.info, 4, i + 1)
                     End While
                     sDescr = Mid(sDescr, 1, Len(sDescr) - 2)
                     sDescr = FromUnicode(sDescr)
                     vData = Mid(frame.info, i + 5)
-                    vData = FromUnicode(vData)
+                    vData = Replace(FromUnicode(vData), Chr(0), "")
                 ElseIf sEncode = 0 Then
                     i = 4
-                    While Right(sDescr, 1) <> Chr(0)
+                    While Right(sDescr, 1) <> Chr(0) And i <= Len(frame.info)
                         sDescr = Mid(frame.info, 4, i - 3)
                         i = i + 1
                     End While
@@ -355,18 +368,19 @@ Public Class ID3
                 vTemp = Mid(frame.info, 1, 3)
                 id3Info.COMM(id3Info.nbCOMM).lng = vTemp
                 If sEncode = 1 Then
-                    i = Len(frame.info) - 3
-                    While Right(sDescr, 2) <> Chr(0) & Chr(0)
-                        sDescr = Mid(frame.info, 4, i)
-                        i = i - 1
+                    ' The description ends at the first double null on a character boundary.
+                    i = -1
+                    While Right(sDescr, 2) <> Chr(0) & Chr(0) And i < Len(frame.info) - 3
+                        i = i + 2
+                        sDescr = Mid(frame.info, 4, i + 1)
                     End While
                     sDescr = Mid(sDescr, 1, Len(sDescr) - 2)
                     sDescr = FromUnicode(sDescr)
                     vData = Mid(frame.info, i + 5)
-                    vData = FromUnicode(vData)
+                    vData = Replace(FromUnicode(vData), Chr(0), "")
                 ElseIf sEncode = 0 Then
                     i = 4
-                    While Right(sDescr, 1) <> Chr(0)
+                    While Right(sDescr, 1) <> Chr(0) And i <= Len(frame.info)
                         sDescr = Mid(frame.info, 4, i - 3)
                         i = i + 1
                     End While
@@ -380,7 +394,7 @@ Public Class ID3
                 ReDim Preserve id3Info.APIC(id3Info.nbAPIC)
                 i = 1
                 vTemp = ""
-                While Right(vTemp, 1) <> Chr(0)
+                While Right(vTemp, 1) <> Chr(0) And i < Len(frame.info)
                     i = i + 1
                     vTemp = Mid(frame.info, 1, i)
                 End While
@@ -391,7 +405,7 @@ Public Class ID3
                     ' From 0, so that the first test takes one character and an empty description ends there.
                     i = 0
                     vTemp = ""
-                    While Right(vTemp, 1) <> Chr(0)
+                    While Right(vTemp, 1) <> Chr(0) And i < Len(frame.info)
                         i = i + 1
                         vTemp = Mid(frame.info, i1, i)
                     End While
@@ -399,7 +413,7 @@ Public Class ID3
                 ElseIf sEncode = 1 Then
                     i = 1
                     vTemp = ""
-                    While Right(vTemp, 2) <> Chr(0) & Chr(0)
+                    While Right(vTemp, 2) <> Chr(0) & Chr(0) And i < Len(frame.info)
                         i = i + 1
                         vTemp = Mid(frame.info, i1, i)
                     End While
@@ -1478,7 +1492,8 @@ Public Class ID3
                 Case "POSS" : isID3v2Tag = True
                 Case "RVAD" : isID3v2Tag = True
                 Case "SYLT" : isID3v2Tag = True
-                Case Else : isID3v2Tag = False
+                ' Another frame id, of capitals and digits, is kept as it is; padding ends the tag.
+                Case Else : isID3v2Tag = sTag Like "[A-Z][A-Z0-9][A-Z0-9][A-Z0-9]"
             End Select
         End If
     End Function

@@ -133,7 +133,8 @@ Public Class ID3v2
                 Album = Trim(Replace(Data.Album, Chr(0), ""))
                 Artiste = Trim(Replace(Data.Artist, Chr(0), ""))
                 Annee = Trim(Replace(Data.sYear, Chr(0), ""))
-                If Trim(Replace(Data.comments, Chr(0), "")) <> "" Then
+                ' The ID3v1 comment is taken only where the ID3v2 tag has none.
+                If Trim(Replace(Data.comments, Chr(0), "")) <> "" And id3Info.nbCOMM = 0 Then
                     id3Info.COMM(0).lng = "fre"
                     id3Info.COMM(0).comments = Trim(Replace(Data.comments, Chr(0), ""))
                     id3Info.nbCOMM += 1
@@ -160,9 +161,10 @@ Public Class ID3v2
 
 
         Me.set_TTAG("TIT2", Titre)
-        Me.set_TTAG("TALB", Album)
-        Me.set_TTAG("TPE1", Artiste)
-        Me.set_TTAG("TYER", Annee)
+        ' Album, artist and year of the ID3v2 tag, where it has them, are kept.
+        If Me.get_TTAG("TALB") = "" Then Me.set_TTAG("TALB", Album)
+        If Me.get_TTAG("TPE1") = "" Then Me.set_TTAG("TPE1", Artiste)
+        If Me.get_TTAG("TYER") = "" Then Me.set_TTAG("TYER", Annee)
         If Temp <> "" Then Me.set_TTAG("TRCK", Temp)
         If TCON <> "" Then Me.set_TTAG("TCON", TCON)
     End Sub
@@ -224,7 +226,8 @@ Public Class ID3v2
                         Exit Do
                     End If
 
-                    lSTailleFrame = BitsToLowFrame(FrameHeader.Size)
+                    ' ID3v2.4 frame sizes are sync-safe, like the tag's size.
+                    If Id3Head.version1 = 4 Then lSTailleFrame = BitsToLow(FrameHeader.Size) Else lSTailleFrame = BitsToLowFrame(FrameHeader.Size)
 
                     If lSTailleFrame > LOF(1) - iPos + 1 Then
                         Exit Do
@@ -235,7 +238,15 @@ Public Class ID3v2
                         ID3v2TAG.info = Space(lSTailleFrame - 1)
                         FileGet(1, ID3v2TAG.Encoding)
                         FileGet(1, ID3v2TAG.info)
+                        Err.Clear()
                         Dispatch(FrameHeader.id, ID3v2TAG)
+                        ' A frame that cannot be read is kept as it is, so that saving writes it back.
+                        If Err.Number <> 0 Then
+                            ReDim Preserve id3Info.AUTRES(id3Info.nbAUTRES)
+                            id3Info.AUTRES(id3Info.nbAUTRES).Tag = FrameHeader.id
+                            id3Info.AUTRES(id3Info.nbAUTRES).donnees = ID3v2TAG
+                            id3Info.nbAUTRES += 1
+                        End If
                         iPos = iPos + lSTailleFrame
                     End If
 
@@ -285,21 +296,22 @@ Public Class ID3v2
             Case "TXXX"
                 ReDim Preserve id3Info.TXXX(id3Info.nbTXXX)
                 If frame.Encoding = 1 Then
-                    lngueTrame = Len(frame.info)
-                    Do While Right(sTmp, 2) <> (vbNullChar & vbNullChar)
-                        sTmp = Mid(frame.info, 1, lngueTrame)
-                        lngueTrame -= 1
+                    ' The description ends at the first double null on a character boundary.
+                    lngueTrame = -1
+                    Do While Right(sTmp, 2) <> (vbNullChar & vbNullChar) And lngueTrame < Len(frame.info)
+                        lngueTrame += 2
+                        sTmp = Mid(frame.info, 1, lngueTrame + 1)
                     Loop
                     sTmp = Mid(sTmp, 1, Len(sTmp) - 2)
                     sTmp = Me.FromUnicode(sTmp)
 
                     sData = Mid(frame.info, lngueTrame + 2)
-                    sData = Me.FromUnicode(sData)
+                    sData = Replace(Me.FromUnicode(sData), vbNullChar, "")
 
                 ElseIf frame.Encoding = 0 Then
                     lngueTrame = 1
 
-                    Do While Right(sTmp, 1) <> vbNullChar
+                    Do While Right(sTmp, 1) <> vbNullChar And lngueTrame <= Len(frame.info)
                         sTmp = Mid(frame.info, 1, lngueTrame)
                         lngueTrame += 1
                     Loop
@@ -328,7 +340,7 @@ Public Class ID3v2
 
                 ElseIf frame.Encoding = 0 Then
                     lngueTrame = 1
-                    Do While Right(sTmp, 1) <> vbNullChar
+                    Do While Right(sTmp, 1) <> vbNullChar And lngueTrame <= Len(frame.info)
                         sTmp = Mid(frame.info, 1, lngueTrame)
                         lngueTrame += 1
                     Loop
@@ -347,22 +359,22 @@ Public Class ID3v2
                 id3Info.USLT(id3Info.nbUSLT).lng = sLng
 
                 If frame.Encoding = 1 Then
-                    lngueTrame = Len(frame.info) - 3
-                    ' Short Content Description
-                    Do While Right(sTmp, 2) <> (vbNullChar & vbNullChar)
-                        sTmp = Mid(frame.info, 4, lngueTrame)
-                        lngueTrame = lngueTrame - 1
+                    lngueTrame = -1
+                    ' Short Content Description, up to the first double null on a character boundary
+                    Do While Right(sTmp, 2) <> (vbNullChar & vbNullChar) And lngueTrame < Len(frame.info) - 3
+                        lngueTrame += 2
+                        sTmp = Mid(frame.info, 4, lngueTrame + 1)
                     Loop
                     sTmp = Mid(sTmp, 1, Len(sTmp) - 2)
                     sTmp = Me.FromUnicode(sTmp)
 
                     ' text information (comment lyrics unsynchronised)
                     sData = Mid(frame.info, lngueTrame + 5)
-                    sData = Me.FromUnicode(sData)
+                    sData = Replace(Me.FromUnicode(sData), vbNullChar, "")
 
                 ElseIf frame.Encoding = 0 Then
                     lngueTrame = 4
-                    Do While Right(sTmp, 1) <> vbNullChar
+                    Do While Right(sTmp, 1) <> vbNullChar And lngueTrame <= Len(frame.info)
                         sTmp = Mid(frame.info, 4, lngueTrame - 3)
                         lngueTrame += 1
                     Loop
@@ -382,22 +394,22 @@ Public Class ID3v2
                 id3Info.COMM(id3Info.nbCOMM).lng = sLng
 
                 If frame.Encoding = 1 Then
-                    lngueTrame = Len(frame.info) - 3
-                    ' Short Content Description
-                    Do While Right(sTmp, 2) <> (vbNullChar & vbNullChar)
-                        sTmp = Mid(frame.info, 4, lngueTrame)
-                        lngueTrame -= 1
+                    lngueTrame = -1
+                    ' Short Content Description, up to the first double null on a character boundary
+                    Do While Right(sTmp, 2) <> (vbNullChar & vbNullChar) And lngueTrame < Len(frame.info) - 3
+                        lngueTrame += 2
+                        sTmp = Mid(frame.info, 4, lngueTrame + 1)
                     Loop
                     sTmp = Mid(sTmp, 1, Len(sTmp) - 2)
                     sTmp = Me.FromUnicode(sTmp)
 
                     ' text information (comments lyrics unsynchronised)
                     sData = Mid(frame.info, lngueTrame + 5)
-                    sData = Me.FromUnicode(sData)
+                    sData = Replace(Me.FromUnicode(sData), vbNullChar, "")
 
                 ElseIf frame.Encoding = 0 Then
                     lngueTrame = 4
-                    Do While Right(sTmp, 1) <> vbNullChar
+                    Do While Right(sTmp, 1) <> vbNullChar And lngueTrame <= Len(frame.info)
                         sTmp = Mid(frame.info, 4, lngueTrame - 3)
                         lngueTrame += 1
                     Loop
@@ -414,7 +426,7 @@ Public Class ID3v2
                 lngueTrame = 1
                 sTmp = ""
 
-                Do While Right(sTmp, 1) <> vbNullChar
+                Do While Right(sTmp, 1) <> vbNullChar And lngueTrame < Len(frame.info)
                     lngueTrame += 1
                     sTmp = Mid(frame.info, 1, lngueTrame)
                 Loop
@@ -428,7 +440,7 @@ Public Class ID3v2
                     ' From 0, so that the first test takes one character and an empty description ends there.
                     lngueTrame = 0
                     sTmp = ""
-                    Do While Right(sTmp, 1) <> vbNullChar
+                    Do While Right(sTmp, 1) <> vbNullChar And lngueTrame < Len(frame.info)
                         lngueTrame = lngueTrame + 1
                         sTmp = Mid(frame.info, lPos, lngueTrame)
                     Loop
@@ -437,7 +449,7 @@ Public Class ID3v2
                 ElseIf frame.Encoding = 1 Then
                     lngueTrame = 1
                     sTmp = ""
-                    Do While Right(sTmp, 2) <> (vbNullChar & vbNullChar)
+                    Do While Right(sTmp, 2) <> (vbNullChar & vbNullChar) And lngueTrame < Len(frame.info)
                         lngueTrame = lngueTrame + 1
                         sTmp = Mid(frame.info, lPos, lngueTrame)
                     Loop
@@ -911,7 +923,8 @@ Public Class ID3v2
     End Function
 
     Public Sub set_TTAG(ByVal sTag As String, ByVal data As String)
-        If Me.get_TTAG(sTag) <> "" Then
+        ' A tag already held with an empty value is updated too, so that it is never held twice.
+        If Array.FindIndex(id3Info.TTAG, 0, id3Info.nbTTAG, Function(T) T.Tag = UCase(sTag)) >= 0 Then
             Dim iPos As Integer
 
             For iPos = 1 To id3Info.nbTTAG
@@ -963,7 +976,8 @@ Public Class ID3v2
     End Sub
 
     Public Sub set_WTAG(ByVal sTag As String, ByVal data As String)
-        If Me.get_WTAG(sTag) <> "" Then
+        ' A tag already held with an empty value is updated too, so that it is never held twice.
+        If Array.FindIndex(id3Info.WTAG, 0, id3Info.nbWTAG, Function(T) T.Tag = UCase(sTag)) >= 0 Then
             Dim iPos As Integer
             For iPos = 1 To id3Info.nbWTAG
                 If UCase(sTag) = id3Info.WTAG(iPos - 1).Tag Then
@@ -1273,7 +1287,8 @@ Public Class ID3v2
                 Case "POSS" : isID3v2Tag = True
                 Case "RVAD" : isID3v2Tag = True
                 Case "SYLT" : isID3v2Tag = True
-                Case Else : isID3v2Tag = False
+                ' Another frame id, of capitals and digits, is kept as it is; padding ends the tag.
+                Case Else : isID3v2Tag = sTag Like "[A-Z][A-Z0-9][A-Z0-9][A-Z0-9]"
             End Select
         End If
         If isID3v2Tag = True Then

@@ -21,7 +21,12 @@ Public Module Mp3Files
 
     ''' <summary>A text frame in UTF-16 with a little-endian BOM (encoding 1).</summary>
     Public Function UnicodeFrame(ByVal Id As String, ByVal Text As String) As Byte()
-        Return Frame(Id, Concat({1, &HFF, &HFE}, System.Text.Encoding.Unicode.GetBytes(Text)))
+        Return Frame(Id, Concat({1}, Utf16(Text)))
+    End Function
+
+    ''' <summary>Text in UTF-16 with a little-endian BOM.</summary>
+    Public Function Utf16(ByVal Text As String) As Byte()
+        Return Concat({&HFF, &HFE}, System.Text.Encoding.Unicode.GetBytes(Text))
     End Function
 
     ''' <summary>A 4x2 red PNG picture.</summary>
