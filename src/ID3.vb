@@ -994,6 +994,7 @@ Public Class ID3
         Tag.GetId3()
         ret = New FrmId3(Tag)
         ret.ShowDialog()
+        ret.Dispose()
     End Sub
     '*** Titre : NECESSAIRE
     Public Function GetTitle() As String Implements ID3Parser.GetTitle

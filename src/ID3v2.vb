@@ -994,6 +994,7 @@ Public Class ID3v2
     Public Sub ShowDialog() Implements ID3Parser.ShowDialog
         Dim F As New FrmId3(Me)
         F.ShowDialog()
+        F.Dispose()
     End Sub
 
     Public Function GetTitle() As String Implements ID3Parser.GetTitle
