@@ -924,7 +924,7 @@ Public Class ID3v2
 
     Public Sub set_TTAG(ByVal sTag As String, ByVal data As String)
         ' A tag already held with an empty value is updated too, so that it is never held twice.
-        If Array.FindIndex(id3Info.TTAG, 0, id3Info.nbTTAG, Function(T) T.Tag = UCase(sTag)) >= 0 Then
+        If id3Info.nbTTAG > 0 AndAlso Array.FindIndex(id3Info.TTAG, 0, id3Info.nbTTAG, Function(T) T.Tag = UCase(sTag)) >= 0 Then
             Dim iPos As Integer
 
             For iPos = 1 To id3Info.nbTTAG
@@ -977,7 +977,7 @@ Public Class ID3v2
 
     Public Sub set_WTAG(ByVal sTag As String, ByVal data As String)
         ' A tag already held with an empty value is updated too, so that it is never held twice.
-        If Array.FindIndex(id3Info.WTAG, 0, id3Info.nbWTAG, Function(T) T.Tag = UCase(sTag)) >= 0 Then
+        If id3Info.nbWTAG > 0 AndAlso Array.FindIndex(id3Info.WTAG, 0, id3Info.nbWTAG, Function(T) T.Tag = UCase(sTag)) >= 0 Then
             Dim iPos As Integer
             For iPos = 1 To id3Info.nbWTAG
                 If UCase(sTag) = id3Info.WTAG(iPos - 1).Tag Then
